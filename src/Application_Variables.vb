@@ -4,7 +4,7 @@
 ''' a path such as LOCALAPPDATA &amp; "\Microsoft\XLive" would then start at the root of the current
 ''' drive. ALL_ARGUMENTS_APPLICATIONS starts empty so that Main can grow it from length 0.
 ''' </summary>
-Public Module VARIABLES_AZERTY_ABCDE_ALPHA_BETA_DELTA_SOFTWAREZATOR_VARIABLES
+Public Module VARIABLES_SOFTWAREZATOR_VARIABLES
     '__Softwarezator______
 
     Public VARIABLES_SOFTWAREZATOR_CURRENT_PLUGIN_VARIABLES As String
@@ -110,7 +110,7 @@ End Module
 ''' All four forms are created together the first time any member of this module is used. After that
 ''' the same objects are reused.
 ''' </summary>
-Public Module VARIABLES_AZERTY_ABCDE_ALPHA_BETA_DELTA_FORMS_SOFTWAREZATOR_VARIABLES
+Public Module VARIABLES_FORMS_SOFTWAREZATOR_VARIABLES
     Public Property GTAIVSavegameBackupToolAbout As New GTAIVSavegameBackupToolAbout_f
     Public Property GTAIVSavegameBackupToolHelp As New GTAIVSavegameBackupToolHelp_f
     Public Property GTAIVSavegameInstaller As New GTAIVSavegameInstaller_f

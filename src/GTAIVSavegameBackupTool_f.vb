@@ -57,8 +57,8 @@ Partial Public Class GTAIVSavegameBackupTool_f
             If ArgumentPassedToCurrentInstance <> Application.ExecutablePath Then
                 ' Grows the array by one slot and writes the argument into it. For example, two
                 ' arguments take the length from 0 to 1 to 2.
-                ReDim Preserve VARIABLES_AZERTY_ABCDE_ALPHA_BETA_DELTA_SOFTWAREZATOR_VARIABLES.ALL_ARGUMENTS_APPLICATIONS(VARIABLES_AZERTY_ABCDE_ALPHA_BETA_DELTA_SOFTWAREZATOR_VARIABLES.ALL_ARGUMENTS_APPLICATIONS.Length)
-                VARIABLES_AZERTY_ABCDE_ALPHA_BETA_DELTA_SOFTWAREZATOR_VARIABLES.ALL_ARGUMENTS_APPLICATIONS(VARIABLES_AZERTY_ABCDE_ALPHA_BETA_DELTA_SOFTWAREZATOR_VARIABLES.ALL_ARGUMENTS_APPLICATIONS.Length - 1) = ArgumentPassedToCurrentInstance
+                ReDim Preserve VARIABLES_SOFTWAREZATOR_VARIABLES.ALL_ARGUMENTS_APPLICATIONS(VARIABLES_SOFTWAREZATOR_VARIABLES.ALL_ARGUMENTS_APPLICATIONS.Length)
+                VARIABLES_SOFTWAREZATOR_VARIABLES.ALL_ARGUMENTS_APPLICATIONS(VARIABLES_SOFTWAREZATOR_VARIABLES.ALL_ARGUMENTS_APPLICATIONS.Length - 1) = ArgumentPassedToCurrentInstance
             End If
         Next
 
@@ -80,9 +80,9 @@ Partial Public Class GTAIVSavegameBackupTool_f
 
             'Does Xlive folder exists ??
             ' IF EXIST
-            VARIABLES_AZERTY_ABCDE_ALPHA_BETA_DELTA_SOFTWAREZATOR_VARIABLES.folderexist4 = My.Computer.FileSystem.DirectoryExists("" & VARIABLES_AZERTY_ABCDE_ALPHA_BETA_DELTA_SOFTWAREZATOR_VARIABLES.LOCALAPPDATA & "\Microsoft\XLive")
-            If VARIABLES_AZERTY_ABCDE_ALPHA_BETA_DELTA_SOFTWAREZATOR_VARIABLES.folderexist4 = "True" Then
-                My.Computer.FileSystem.CopyDirectory("" & VARIABLES_AZERTY_ABCDE_ALPHA_BETA_DELTA_SOFTWAREZATOR_VARIABLES.LOCALAPPDATA & "\Microsoft\XLive", "" & Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\GTA IV Savegame Backup Tool\XLive", True)
+            VARIABLES_SOFTWAREZATOR_VARIABLES.folderexist4 = My.Computer.FileSystem.DirectoryExists("" & VARIABLES_SOFTWAREZATOR_VARIABLES.LOCALAPPDATA & "\Microsoft\XLive")
+            If VARIABLES_SOFTWAREZATOR_VARIABLES.folderexist4 = "True" Then
+                My.Computer.FileSystem.CopyDirectory("" & VARIABLES_SOFTWAREZATOR_VARIABLES.LOCALAPPDATA & "\Microsoft\XLive", "" & Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\GTA IV Savegame Backup Tool\XLive", True)
                 'NOT EXIST
             Else
                 ' Only an OK button is offered, so the backup always goes on to the savegames.
@@ -91,16 +91,16 @@ Partial Public Class GTAIVSavegameBackupTool_f
 
             'Does folder Rockstar games/GTA IV/savegames exists ???
             'SI EXISTE
-            VARIABLES_AZERTY_ABCDE_ALPHA_BETA_DELTA_SOFTWAREZATOR_VARIABLES.folderexist1 = My.Computer.FileSystem.DirectoryExists("" & Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\Rockstar Games\GTA IV\savegames")
+            VARIABLES_SOFTWAREZATOR_VARIABLES.folderexist1 = My.Computer.FileSystem.DirectoryExists("" & Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\Rockstar Games\GTA IV\savegames")
             ' Documents is preferred. Otherwise the savegames are read from LOCALAPPDATA into the
             ' same backup folder. If neither folder exists, CopyDirectory throws and the catch
             ' shows the error after XLive may already have been copied.
-            If VARIABLES_AZERTY_ABCDE_ALPHA_BETA_DELTA_SOFTWAREZATOR_VARIABLES.folderexist1 = "True" Then
+            If VARIABLES_SOFTWAREZATOR_VARIABLES.folderexist1 = "True" Then
                 My.Computer.FileSystem.CopyDirectory("" & Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\Rockstar Games\GTA IV\savegames", "" & Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\GTA IV Savegame Backup Tool\savegames", True)
                 MessageBox.Show("Backup successful !", "GTA IV Savegame Backup Tool", MessageBoxButtons.OK, MessageBoxIcon.Information).ToString()
                 'SI EXISTE PAS
             Else
-                My.Computer.FileSystem.CopyDirectory("" & VARIABLES_AZERTY_ABCDE_ALPHA_BETA_DELTA_SOFTWAREZATOR_VARIABLES.LOCALAPPDATA & "\Rockstar Games\GTA IV\savegames", "" & Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\GTA IV Savegame Backup Tool\savegames", True)
+                My.Computer.FileSystem.CopyDirectory("" & VARIABLES_SOFTWAREZATOR_VARIABLES.LOCALAPPDATA & "\Rockstar Games\GTA IV\savegames", "" & Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\GTA IV Savegame Backup Tool\savegames", True)
                 MessageBox.Show("Backup successful !", "GTA IV Savegame Backup Tool", MessageBoxButtons.OK, MessageBoxIcon.Information).ToString()
             End If
             '******************************************************************************************************************
@@ -115,7 +115,7 @@ Partial Public Class GTAIVSavegameBackupTool_f
         Try
             ' The same shared instance is reused each time. A closed modal dialog is hidden, not
             ' disposed, so it can be shown again.
-            VARIABLES_AZERTY_ABCDE_ALPHA_BETA_DELTA_FORMS_SOFTWAREZATOR_VARIABLES.GTAIVSavegameBackupToolAbout.ShowDialog()
+            VARIABLES_FORMS_SOFTWAREZATOR_VARIABLES.GTAIVSavegameBackupToolAbout.ShowDialog()
         Catch EX As Exception
             Dim ERRORMSG As Exception = EX
             MessageBox.Show(ERRORMSG.Message, "GTAIVSavegameBackupTool", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -145,14 +145,14 @@ Partial Public Class GTAIVSavegameBackupTool_f
 
             'Does folder Rockstar games/GTA IV/savegames exists ???
             'SI EXISTE
-            VARIABLES_AZERTY_ABCDE_ALPHA_BETA_DELTA_SOFTWAREZATOR_VARIABLES.folderexist2 = My.Computer.FileSystem.DirectoryExists("" & Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\Rockstar Games\GTA IV\savegames")
+            VARIABLES_SOFTWAREZATOR_VARIABLES.folderexist2 = My.Computer.FileSystem.DirectoryExists("" & Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\Rockstar Games\GTA IV\savegames")
             ' The restore target follows whichever game folder exists now: Documents if present,
             ' otherwise LOCALAPPDATA, which CopyDirectory creates if needed.
-            If VARIABLES_AZERTY_ABCDE_ALPHA_BETA_DELTA_SOFTWAREZATOR_VARIABLES.folderexist2 = "True" Then
+            If VARIABLES_SOFTWAREZATOR_VARIABLES.folderexist2 = "True" Then
                 My.Computer.FileSystem.CopyDirectory("" & Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\GTA IV Savegame Backup Tool\savegames", "" & Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\Rockstar Games\GTA IV\savegames", True)
                 'SI EXISTE PAS
             Else
-                My.Computer.FileSystem.CopyDirectory("" & Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\GTA IV Savegame Backup Tool\savegames", "" & VARIABLES_AZERTY_ABCDE_ALPHA_BETA_DELTA_SOFTWAREZATOR_VARIABLES.LOCALAPPDATA & "\Rockstar Games\GTA IV\savegames", True)
+                My.Computer.FileSystem.CopyDirectory("" & Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\GTA IV Savegame Backup Tool\savegames", "" & VARIABLES_SOFTWAREZATOR_VARIABLES.LOCALAPPDATA & "\Rockstar Games\GTA IV\savegames", True)
             End If
 
 
@@ -161,10 +161,10 @@ Partial Public Class GTAIVSavegameBackupTool_f
 
             'Does Xlive folder exists ???
             'SI EXISTE
-            VARIABLES_AZERTY_ABCDE_ALPHA_BETA_DELTA_SOFTWAREZATOR_VARIABLES.folderexist5 = My.Computer.FileSystem.DirectoryExists("" & Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\GTA IV Savegame Backup Tool\XLive")
+            VARIABLES_SOFTWAREZATOR_VARIABLES.folderexist5 = My.Computer.FileSystem.DirectoryExists("" & Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\GTA IV Savegame Backup Tool\XLive")
             'SI EXISTE
-            If VARIABLES_AZERTY_ABCDE_ALPHA_BETA_DELTA_SOFTWAREZATOR_VARIABLES.folderexist5 = "True" Then
-                My.Computer.FileSystem.CopyDirectory("" & Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\GTA IV Savegame Backup Tool\XLive", "" & VARIABLES_AZERTY_ABCDE_ALPHA_BETA_DELTA_SOFTWAREZATOR_VARIABLES.LOCALAPPDATA & "\Microsoft\XLive", True)
+            If VARIABLES_SOFTWAREZATOR_VARIABLES.folderexist5 = "True" Then
+                My.Computer.FileSystem.CopyDirectory("" & Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\GTA IV Savegame Backup Tool\XLive", "" & VARIABLES_SOFTWAREZATOR_VARIABLES.LOCALAPPDATA & "\Microsoft\XLive", True)
                 ' Both branches end with the same success message. A missing XLive backup only
                 ' adds a warning first.
                 MessageBox.Show("Restoration successful ! ", "GTA IV Savegame Backup Tool", MessageBoxButtons.OK, MessageBoxIcon.Information).ToString()
@@ -183,7 +183,7 @@ Partial Public Class GTAIVSavegameBackupTool_f
 
     Public Sub help_click(sender As Object, e As EventArgs) Handles linkLabel2.Click
         Try
-            VARIABLES_AZERTY_ABCDE_ALPHA_BETA_DELTA_FORMS_SOFTWAREZATOR_VARIABLES.GTAIVSavegameBackupToolHelp.ShowDialog()
+            VARIABLES_FORMS_SOFTWAREZATOR_VARIABLES.GTAIVSavegameBackupToolHelp.ShowDialog()
 
         Catch EX As Exception
             Dim ERRORMSG As Exception = EX
@@ -194,7 +194,7 @@ Partial Public Class GTAIVSavegameBackupTool_f
 
     Public Sub rungtaivsi_click(sender As Object, e As EventArgs) Handles button5.Click
         Try
-            VARIABLES_AZERTY_ABCDE_ALPHA_BETA_DELTA_FORMS_SOFTWAREZATOR_VARIABLES.GTAIVSavegameInstaller.ShowDialog()
+            VARIABLES_FORMS_SOFTWAREZATOR_VARIABLES.GTAIVSavegameInstaller.ShowDialog()
 
         Catch EX As Exception
             Dim ERRORMSG As Exception = EX
