@@ -106,8 +106,7 @@ Partial Public Class GTAIVSavegameBackupTool_f
             '******************************************************************************************************************
 
         Catch EX As Exception
-            Dim ERRORMSG As Exception = EX
-            MessageBox.Show(ERRORMSG.Message, "GTAIVSavegameBackupTool", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(EX.Message, "GTAIVSavegameBackupTool", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -117,8 +116,7 @@ Partial Public Class GTAIVSavegameBackupTool_f
             ' disposed, so it can be shown again.
             VARIABLES_FORMS_SOFTWAREZATOR_VARIABLES.GTAIVSavegameBackupToolAbout.ShowDialog()
         Catch EX As Exception
-            Dim ERRORMSG As Exception = EX
-            MessageBox.Show(ERRORMSG.Message, "GTAIVSavegameBackupTool", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(EX.Message, "GTAIVSavegameBackupTool", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
     End Sub
@@ -128,8 +126,7 @@ Partial Public Class GTAIVSavegameBackupTool_f
             Application.Exit()
 
         Catch EX As Exception
-            Dim ERRORMSG As Exception = EX
-            MessageBox.Show(ERRORMSG.Message, "GTAIVSavegameBackupTool", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(EX.Message, "GTAIVSavegameBackupTool", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
     End Sub
@@ -176,8 +173,7 @@ Partial Public Class GTAIVSavegameBackupTool_f
 
 
         Catch EX As Exception
-            Dim ERRORMSG As Exception = EX
-            MessageBox.Show(ERRORMSG.Message, "GTAIVSavegameBackupTool", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(EX.Message, "GTAIVSavegameBackupTool", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
     End Sub
 
@@ -186,8 +182,7 @@ Partial Public Class GTAIVSavegameBackupTool_f
             VARIABLES_FORMS_SOFTWAREZATOR_VARIABLES.GTAIVSavegameBackupToolHelp.ShowDialog()
 
         Catch EX As Exception
-            Dim ERRORMSG As Exception = EX
-            MessageBox.Show(ERRORMSG.Message, "GTAIVSavegameBackupTool", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(EX.Message, "GTAIVSavegameBackupTool", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
     End Sub
@@ -197,8 +192,7 @@ Partial Public Class GTAIVSavegameBackupTool_f
             VARIABLES_FORMS_SOFTWAREZATOR_VARIABLES.GTAIVSavegameInstaller.ShowDialog()
 
         Catch EX As Exception
-            Dim ERRORMSG As Exception = EX
-            MessageBox.Show(ERRORMSG.Message, "GTAIVSavegameBackupTool", MessageBoxButtons.OK, MessageBoxIcon.Error)
+            MessageBox.Show(EX.Message, "GTAIVSavegameBackupTool", MessageBoxButtons.OK, MessageBoxIcon.Error)
 
         End Try
     End Sub
