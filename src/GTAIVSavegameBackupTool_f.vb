@@ -86,7 +86,7 @@ Partial Public Class GTAIVSavegameBackupTool_f
                 'NOT EXIST
             Else
                 ' Only an OK button is offered, so the backup always goes on to the savegames.
-                MessageBox.Show("XLive folder has not been found on your computer. " & Environment.NewLine & "GTA IV Savegame Backup Tool will now try to backup your savegame files only." & Environment.NewLine & "" & Environment.NewLine & "Click OK to proceed backup.", "GTA IV Savegame Backup Tool", MessageBoxButtons.OK, MessageBoxIcon.Exclamation).ToString()
+                MessageBox.Show("XLive folder has not been found on your computer. " & Environment.NewLine & "GTA IV Savegame Backup Tool will now try to backup your savegame files only." & Environment.NewLine & "" & Environment.NewLine & "Click OK to proceed backup.", "GTA IV Savegame Backup Tool", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
 
             'Does folder Rockstar games/GTA IV/savegames exists ???
@@ -97,11 +97,11 @@ Partial Public Class GTAIVSavegameBackupTool_f
             ' shows the error after XLive may already have been copied.
             If VARIABLES_SOFTWAREZATOR_VARIABLES.folderexist1 = "True" Then
                 My.Computer.FileSystem.CopyDirectory("" & Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\Rockstar Games\GTA IV\savegames", "" & Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\GTA IV Savegame Backup Tool\savegames", True)
-                MessageBox.Show("Backup successful !", "GTA IV Savegame Backup Tool", MessageBoxButtons.OK, MessageBoxIcon.Information).ToString()
+                MessageBox.Show("Backup successful !", "GTA IV Savegame Backup Tool", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 'SI EXISTE PAS
             Else
                 My.Computer.FileSystem.CopyDirectory("" & VARIABLES_SOFTWAREZATOR_VARIABLES.LOCALAPPDATA & "\Rockstar Games\GTA IV\savegames", "" & Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\GTA IV Savegame Backup Tool\savegames", True)
-                MessageBox.Show("Backup successful !", "GTA IV Savegame Backup Tool", MessageBoxButtons.OK, MessageBoxIcon.Information).ToString()
+                MessageBox.Show("Backup successful !", "GTA IV Savegame Backup Tool", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
             '******************************************************************************************************************
 
@@ -164,11 +164,11 @@ Partial Public Class GTAIVSavegameBackupTool_f
                 My.Computer.FileSystem.CopyDirectory("" & Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\GTA IV Savegame Backup Tool\XLive", "" & VARIABLES_SOFTWAREZATOR_VARIABLES.LOCALAPPDATA & "\Microsoft\XLive", True)
                 ' Both branches end with the same success message. A missing XLive backup only
                 ' adds a warning first.
-                MessageBox.Show("Restoration successful ! ", "GTA IV Savegame Backup Tool", MessageBoxButtons.OK, MessageBoxIcon.Information).ToString()
+                MessageBox.Show("Restoration successful ! ", "GTA IV Savegame Backup Tool", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
                 'SI EXISTE PAS
-                MessageBox.Show("The XLive folder has not been backuped therefore it can't be restored." & Environment.NewLine & "" & Environment.NewLine & "Click OK to proceed retoration." & Environment.NewLine & "", "GTA IV Savegame Backup Tool", MessageBoxButtons.OK, MessageBoxIcon.Exclamation).ToString()
-                MessageBox.Show("Restoration successful ! ", "GTA IV Savegame Backup Tool", MessageBoxButtons.OK, MessageBoxIcon.Information).ToString()
+                MessageBox.Show("The XLive folder has not been backuped therefore it can't be restored." & Environment.NewLine & "" & Environment.NewLine & "Click OK to proceed retoration." & Environment.NewLine & "", "GTA IV Savegame Backup Tool", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                MessageBox.Show("Restoration successful ! ", "GTA IV Savegame Backup Tool", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
 
 

@@ -14,9 +14,9 @@ Public Class GTAIVSavegameInstaller_f
             ' A folder counts as valid only if it holds a file named exactly SGTA400.
             fileexist1 = My.Computer.FileSystem.FileExists("" & folderbrowser1 & "\SGTA400")
             If fileexist1 = False Then
-                MessageBox.Show("You selected the folder below : " & folderbrowser1 & " ." & System.Environment.NewLine & "" & System.Environment.NewLine & "There is no valid savegame files in this folder.", "GTA IV Savegame Installer", MessageBoxButtons.OK, MessageBoxIcon.Error).ToString()
+                MessageBox.Show("You selected the folder below : " & folderbrowser1 & " ." & System.Environment.NewLine & "" & System.Environment.NewLine & "There is no valid savegame files in this folder.", "GTA IV Savegame Installer", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Else
-                MessageBox.Show("You selected the folder below : " & folderbrowser1 & " .", "GTA IV Savegame Installer", MessageBoxButtons.OK, MessageBoxIcon.Information).ToString()
+                MessageBox.Show("You selected the folder below : " & folderbrowser1 & " .", "GTA IV Savegame Installer", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message, "GTAIVSavegameBackupTool", MessageBoxButtons.OK, MessageBoxIcon.Error)
@@ -40,12 +40,12 @@ Public Class GTAIVSavegameInstaller_f
                 ' Removing the staged copy leaves the bundled folder without a save for the next
                 ' install. If an earlier step throws, this is skipped and the staged file stays.
                 My.Computer.FileSystem.DeleteFile("" + Application.StartupPath + "\Savegames\user_e0000030748069bf\SGTA400", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently)
-                MessageBox.Show("Installation completed !", "GTA IV Savegame Installer", MessageBoxButtons.OK, MessageBoxIcon.Information).ToString()
+                MessageBox.Show("Installation completed !", "GTA IV Savegame Installer", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
                 My.Computer.FileSystem.CopyFile("" & folderbrowser1 & "\SGTA400", "" + Application.StartupPath + "\Savegames\user_e0000030748069bf\SGTA400", True)
                 My.Computer.FileSystem.CopyDirectory("" + Application.StartupPath + "\Savegames\user_e0000030748069bf", "" & LOCALAPPDATA & "\Rockstar Games\GTA IV\savegames\user_e0000030748069bf", True)
                 My.Computer.FileSystem.DeleteFile("" + Application.StartupPath + "\Savegames\user_e0000030748069bf\SGTA400", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently)
-                MessageBox.Show("Installation completed !", "GTA IV Savegame Installer", MessageBoxButtons.OK, MessageBoxIcon.Information).ToString()
+                MessageBox.Show("Installation completed !", "GTA IV Savegame Installer", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         Catch ex As Exception
             MessageBox.Show(ex.Message, "GTAIVSavegameBackupTool", MessageBoxButtons.OK, MessageBoxIcon.Error)
