@@ -15,7 +15,7 @@ Partial Class GTAIVSavegameBackupToolAbout_f
         Me.label1.Name = "label1"
         Me.label1.Size = New System.Drawing.Size(300, 60)
         Me.label1.TabIndex = 0
-        Me.label1.Text = "GTA IV Savegame Backup Tool + GTA IV Savegame Installer" & System.Environment.NewLine & "" & System.Environment.NewLine & "By SelteTec"
+        Me.label1.Text = "GTA IV Savegame Backup Tool + GTA IV Savegame Installer" & System.Environment.NewLine & System.Environment.NewLine & "By SelteTec"
         '
         'button1
         '

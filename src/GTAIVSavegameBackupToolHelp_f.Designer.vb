@@ -15,8 +15,8 @@ Partial Class GTAIVSavegameBackupToolHelp_f
         Me.label1.Name = "label1"
         Me.label1.Size = New System.Drawing.Size(400, 180)
         Me.label1.TabIndex = 0
-        Me.label1.Text = "Backup : copies the XLive folder (Local AppData\Microsoft\XLive) and the GTA IV savegames folder (Documents or Local AppData\Rockstar Games\GTA IV\savegames) into Documents\GTA IV Savegame Backup Tool." & System.Environment.NewLine & "" & System.Environment.NewLine & _
-            "Restore : copies the backed up savegames and XLive folder back to where the game reads them." & System.Environment.NewLine & "" & System.Environment.NewLine & _
+        Me.label1.Text = "Backup : copies the XLive folder (Local AppData\Microsoft\XLive) and the GTA IV savegames folder (Documents or Local AppData\Rockstar Games\GTA IV\savegames) into Documents\GTA IV Savegame Backup Tool." & System.Environment.NewLine & System.Environment.NewLine & _
+            "Restore : copies the backed up savegames and XLive folder back to where the game reads them." & System.Environment.NewLine & System.Environment.NewLine & _
             "Launch GTA IV Savegame Installer : select a folder holding a SGTA400 savegame file, then click on ""Install"" to install it in the GTA IV savegames folder."
         '
         'button1

@@ -80,27 +80,27 @@ Partial Public Class GTAIVSavegameBackupTool_f
 
             'Does Xlive folder exists ??
             ' IF EXIST
-            VARIABLES_SOFTWAREZATOR_VARIABLES.folderexist4 = My.Computer.FileSystem.DirectoryExists("" & VARIABLES_SOFTWAREZATOR_VARIABLES.LOCALAPPDATA & "\Microsoft\XLive")
+            VARIABLES_SOFTWAREZATOR_VARIABLES.folderexist4 = My.Computer.FileSystem.DirectoryExists(VARIABLES_SOFTWAREZATOR_VARIABLES.LOCALAPPDATA & "\Microsoft\XLive")
             If VARIABLES_SOFTWAREZATOR_VARIABLES.folderexist4 = "True" Then
-                My.Computer.FileSystem.CopyDirectory("" & VARIABLES_SOFTWAREZATOR_VARIABLES.LOCALAPPDATA & "\Microsoft\XLive", "" & Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\GTA IV Savegame Backup Tool\XLive", True)
+                My.Computer.FileSystem.CopyDirectory(VARIABLES_SOFTWAREZATOR_VARIABLES.LOCALAPPDATA & "\Microsoft\XLive", Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\GTA IV Savegame Backup Tool\XLive", True)
                 'NOT EXIST
             Else
                 ' Only an OK button is offered, so the backup always goes on to the savegames.
-                MessageBox.Show("XLive folder has not been found on your computer. " & Environment.NewLine & "GTA IV Savegame Backup Tool will now try to backup your savegame files only." & Environment.NewLine & "" & Environment.NewLine & "Click OK to proceed backup.", "GTA IV Savegame Backup Tool", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                MessageBox.Show("XLive folder has not been found on your computer. " & Environment.NewLine & "GTA IV Savegame Backup Tool will now try to backup your savegame files only." & Environment.NewLine & Environment.NewLine & "Click OK to proceed backup.", "GTA IV Savegame Backup Tool", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             End If
 
             'Does folder Rockstar games/GTA IV/savegames exists ???
             'SI EXISTE
-            VARIABLES_SOFTWAREZATOR_VARIABLES.folderexist1 = My.Computer.FileSystem.DirectoryExists("" & Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\Rockstar Games\GTA IV\savegames")
+            VARIABLES_SOFTWAREZATOR_VARIABLES.folderexist1 = My.Computer.FileSystem.DirectoryExists(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\Rockstar Games\GTA IV\savegames")
             ' Documents is preferred. Otherwise the savegames are read from LOCALAPPDATA into the
             ' same backup folder. If neither folder exists, CopyDirectory throws and the catch
             ' shows the error after XLive may already have been copied.
             If VARIABLES_SOFTWAREZATOR_VARIABLES.folderexist1 = "True" Then
-                My.Computer.FileSystem.CopyDirectory("" & Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\Rockstar Games\GTA IV\savegames", "" & Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\GTA IV Savegame Backup Tool\savegames", True)
+                My.Computer.FileSystem.CopyDirectory(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\Rockstar Games\GTA IV\savegames", Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\GTA IV Savegame Backup Tool\savegames", True)
                 MessageBox.Show("Backup successful !", "GTA IV Savegame Backup Tool", MessageBoxButtons.OK, MessageBoxIcon.Information)
                 'SI EXISTE PAS
             Else
-                My.Computer.FileSystem.CopyDirectory("" & VARIABLES_SOFTWAREZATOR_VARIABLES.LOCALAPPDATA & "\Rockstar Games\GTA IV\savegames", "" & Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\GTA IV Savegame Backup Tool\savegames", True)
+                My.Computer.FileSystem.CopyDirectory(VARIABLES_SOFTWAREZATOR_VARIABLES.LOCALAPPDATA & "\Rockstar Games\GTA IV\savegames", Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\GTA IV Savegame Backup Tool\savegames", True)
                 MessageBox.Show("Backup successful !", "GTA IV Savegame Backup Tool", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
             '******************************************************************************************************************
@@ -142,14 +142,14 @@ Partial Public Class GTAIVSavegameBackupTool_f
 
             'Does folder Rockstar games/GTA IV/savegames exists ???
             'SI EXISTE
-            VARIABLES_SOFTWAREZATOR_VARIABLES.folderexist2 = My.Computer.FileSystem.DirectoryExists("" & Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\Rockstar Games\GTA IV\savegames")
+            VARIABLES_SOFTWAREZATOR_VARIABLES.folderexist2 = My.Computer.FileSystem.DirectoryExists(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\Rockstar Games\GTA IV\savegames")
             ' The restore target follows whichever game folder exists now: Documents if present,
             ' otherwise LOCALAPPDATA, which CopyDirectory creates if needed.
             If VARIABLES_SOFTWAREZATOR_VARIABLES.folderexist2 = "True" Then
-                My.Computer.FileSystem.CopyDirectory("" & Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\GTA IV Savegame Backup Tool\savegames", "" & Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\Rockstar Games\GTA IV\savegames", True)
+                My.Computer.FileSystem.CopyDirectory(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\GTA IV Savegame Backup Tool\savegames", Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\Rockstar Games\GTA IV\savegames", True)
                 'SI EXISTE PAS
             Else
-                My.Computer.FileSystem.CopyDirectory("" & Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\GTA IV Savegame Backup Tool\savegames", "" & VARIABLES_SOFTWAREZATOR_VARIABLES.LOCALAPPDATA & "\Rockstar Games\GTA IV\savegames", True)
+                My.Computer.FileSystem.CopyDirectory(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\GTA IV Savegame Backup Tool\savegames", VARIABLES_SOFTWAREZATOR_VARIABLES.LOCALAPPDATA & "\Rockstar Games\GTA IV\savegames", True)
             End If
 
 
@@ -158,16 +158,16 @@ Partial Public Class GTAIVSavegameBackupTool_f
 
             'Does Xlive folder exists ???
             'SI EXISTE
-            VARIABLES_SOFTWAREZATOR_VARIABLES.folderexist5 = My.Computer.FileSystem.DirectoryExists("" & Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\GTA IV Savegame Backup Tool\XLive")
+            VARIABLES_SOFTWAREZATOR_VARIABLES.folderexist5 = My.Computer.FileSystem.DirectoryExists(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\GTA IV Savegame Backup Tool\XLive")
             'SI EXISTE
             If VARIABLES_SOFTWAREZATOR_VARIABLES.folderexist5 = "True" Then
-                My.Computer.FileSystem.CopyDirectory("" & Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\GTA IV Savegame Backup Tool\XLive", "" & VARIABLES_SOFTWAREZATOR_VARIABLES.LOCALAPPDATA & "\Microsoft\XLive", True)
+                My.Computer.FileSystem.CopyDirectory(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) & "\GTA IV Savegame Backup Tool\XLive", VARIABLES_SOFTWAREZATOR_VARIABLES.LOCALAPPDATA & "\Microsoft\XLive", True)
                 ' Both branches end with the same success message. A missing XLive backup only
                 ' adds a warning first.
                 MessageBox.Show("Restoration successful ! ", "GTA IV Savegame Backup Tool", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
                 'SI EXISTE PAS
-                MessageBox.Show("The XLive folder has not been backuped therefore it can't be restored." & Environment.NewLine & "" & Environment.NewLine & "Click OK to proceed retoration." & Environment.NewLine & "", "GTA IV Savegame Backup Tool", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
+                MessageBox.Show("The XLive folder has not been backuped therefore it can't be restored." & Environment.NewLine & Environment.NewLine & "Click OK to proceed retoration." & Environment.NewLine, "GTA IV Savegame Backup Tool", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
                 MessageBox.Show("Restoration successful ! ", "GTA IV Savegame Backup Tool", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
 

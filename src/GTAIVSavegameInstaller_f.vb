@@ -12,9 +12,9 @@ Public Class GTAIVSavegameInstaller_f
                 folderbrowser1 = Nothing
             End If
             ' A folder counts as valid only if it holds a file named exactly SGTA400.
-            fileexist1 = My.Computer.FileSystem.FileExists("" & folderbrowser1 & "\SGTA400")
+            fileexist1 = My.Computer.FileSystem.FileExists(folderbrowser1 & "\SGTA400")
             If fileexist1 = False Then
-                MessageBox.Show("You selected the folder below : " & folderbrowser1 & " ." & System.Environment.NewLine & "" & System.Environment.NewLine & "There is no valid savegame files in this folder.", "GTA IV Savegame Installer", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                MessageBox.Show("You selected the folder below : " & folderbrowser1 & " ." & System.Environment.NewLine & System.Environment.NewLine & "There is no valid savegame files in this folder.", "GTA IV Savegame Installer", MessageBoxButtons.OK, MessageBoxIcon.Error)
             Else
                 MessageBox.Show("You selected the folder below : " & folderbrowser1 & " .", "GTA IV Savegame Installer", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
@@ -30,21 +30,21 @@ Public Class GTAIVSavegameInstaller_f
         Try
             ' The Documents location is used only when its savegames folder already exists.
             ' Otherwise the save goes under LOCALAPPDATA.
-            folderexist3 = My.Computer.FileSystem.DirectoryExists("" + Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) + "\Rockstar Games\GTA IV\savegames")
+            folderexist3 = My.Computer.FileSystem.DirectoryExists(Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) + "\Rockstar Games\GTA IV\savegames")
             If folderexist3 = "True" Then
                 ' The chosen save is staged inside the bundled profile folder so that the next
                 ' copy installs the profile and the save together, overwriting any files already
                 ' at the target.
-                My.Computer.FileSystem.CopyFile("" & folderbrowser1 & "\SGTA400", "" + Application.StartupPath + "\Savegames\user_e0000030748069bf\SGTA400", True)
-                My.Computer.FileSystem.CopyDirectory("" + Application.StartupPath + "\Savegames\user_e0000030748069bf", "" + Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) + "\Rockstar Games\GTA IV\savegames\user_e0000030748069bf", True)
+                My.Computer.FileSystem.CopyFile(folderbrowser1 & "\SGTA400", Application.StartupPath + "\Savegames\user_e0000030748069bf\SGTA400", True)
+                My.Computer.FileSystem.CopyDirectory(Application.StartupPath + "\Savegames\user_e0000030748069bf", Environment.GetFolderPath(Environment.SpecialFolder.MyDocuments) + "\Rockstar Games\GTA IV\savegames\user_e0000030748069bf", True)
                 ' Removing the staged copy leaves the bundled folder without a save for the next
                 ' install. If an earlier step throws, this is skipped and the staged file stays.
-                My.Computer.FileSystem.DeleteFile("" + Application.StartupPath + "\Savegames\user_e0000030748069bf\SGTA400", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently)
+                My.Computer.FileSystem.DeleteFile(Application.StartupPath + "\Savegames\user_e0000030748069bf\SGTA400", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently)
                 MessageBox.Show("Installation completed !", "GTA IV Savegame Installer", MessageBoxButtons.OK, MessageBoxIcon.Information)
             Else
-                My.Computer.FileSystem.CopyFile("" & folderbrowser1 & "\SGTA400", "" + Application.StartupPath + "\Savegames\user_e0000030748069bf\SGTA400", True)
-                My.Computer.FileSystem.CopyDirectory("" + Application.StartupPath + "\Savegames\user_e0000030748069bf", "" & LOCALAPPDATA & "\Rockstar Games\GTA IV\savegames\user_e0000030748069bf", True)
-                My.Computer.FileSystem.DeleteFile("" + Application.StartupPath + "\Savegames\user_e0000030748069bf\SGTA400", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently)
+                My.Computer.FileSystem.CopyFile(folderbrowser1 & "\SGTA400", Application.StartupPath + "\Savegames\user_e0000030748069bf\SGTA400", True)
+                My.Computer.FileSystem.CopyDirectory(Application.StartupPath + "\Savegames\user_e0000030748069bf", LOCALAPPDATA & "\Rockstar Games\GTA IV\savegames\user_e0000030748069bf", True)
+                My.Computer.FileSystem.DeleteFile(Application.StartupPath + "\Savegames\user_e0000030748069bf\SGTA400", Microsoft.VisualBasic.FileIO.UIOption.OnlyErrorDialogs, Microsoft.VisualBasic.FileIO.RecycleOption.DeletePermanently)
                 MessageBox.Show("Installation completed !", "GTA IV Savegame Installer", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End If
         Catch ex As Exception
