@@ -23,9 +23,9 @@ Partial Public Class GTAIVSavegameBackupTool_f
         ' Counts running processes named like this executable, including this one. The first match
         ' only sets the flag; any later match makes this copy kill itself before a window opens. A
         ' copy started from a renamed executable is not counted.
-        For Each [single] As Process In Process.GetProcesses
+        For Each RunningProcess As Process In Process.GetProcesses
 
-            If [single].ProcessName = "GTAIVSavegameBackupTool" Then
+            If RunningProcess.ProcessName = "GTAIVSavegameBackupTool" Then
                 If AlreadyExists = True Then
                     'Program already running
                     Process.GetCurrentProcess.Kill()
