@@ -48,7 +48,6 @@ Partial Public Class GTAIVSavegameBackupTool_f
 
 
         My.Resources.Culture = Globalization.CultureInfo.InvariantCulture()
-        My.Resources.Culture = My.Resources.Culture
         'Retrieve the arguments passed to the current process
         Application.SetCompatibleTextRenderingDefault(False)
         ' The first argument is the executable path, so it is skipped. Any other argument equal to
